@@ -1,0 +1,65 @@
+Imports System.Web
+Imports System.IO
+
+Public Class clsLogFiles
+	Private objSettings As New clsSettings
+	Private m_FilePathInfo As String
+	
+	Public Sub New()
+
+	End Sub
+	
+	Public Sub createLog()
+
+		Dim logPath As String = objSettings.LogPath
+		' Day, month and year are joined without padding, so day 5 and month 3 give 53
+		' followed by the year.
+		Dim objHourLogFile As New FileInfo(logPath & "/" & Now.Day & Now.Month & Now.Year  & ".csv")
+		filePathInfo = logPath & "/" & Now.Day & Now.Month & Now.Year & ".csv"
+		If objHourLogFile.Exists = False Then
+			' Close at once so the handle is released before later appends open the file.
+			objHourLogFile.Create().Close()
+			objHourLogFile = Nothing
+		End If
+		
+		Dim objErrorLogfile As New FileInfo(logPath & "/errorLog.log")
+		
+		If objErrorLogfile.Exists = False Then
+			objErrorLogfile.Create().Close()
+			objErrorLogfile = Nothing
+		End If
+		
+	End Sub
+	
+	Public Sub writeToLog(ByVal logText As String)
+		Dim logPath As String = objSettings.LogPath
+		Dim objLogfile As New FileInfo(logPath & "/" & Now.Day & Now.Month & Now.Year  & ".csv")
+		filePathInfo = logPath & "/" & Now.Day & Now.Month & Now.Year  & ".csv"
+		
+		objLogfile = Nothing
+		
+		' AppendText creates the file when missing, so createLog need not run first.
+		Dim sw As StreamWriter = File.AppendText(filePathInfo)
+		sw.WriteLine(logText)
+		sw.Close()
+		sw = Nothing
+	End Sub
+	
+	Public Sub writeToErrorLog(ByVal logText As String)
+		' An empty LogPath roots this path at the current drive.
+		Dim sw As StreamWriter = File.AppendText(objSettings.LogPath & "/errorLog.log")
+		sw.WriteLine(logText)
+		sw.Close()
+		sw = Nothing
+		
+	End Sub
+	
+	Private Property filePathInfo() As String
+		Get
+			Return m_FilePathInfo
+		End Get
+		Set
+			m_FilePathInfo = value
+		End Set
+	End Property
+End Class

@@ -1,0 +1,53 @@
+Imports System.ComponentModel
+Imports System.Text.RegularExpressions
+
+Public Class clsValidate
+	Inherits System.ComponentModel.Component
+
+	Public Sub New(ByVal Container As System.ComponentModel.IContainer)
+		MyClass.New()
+
+		'Required for Windows.Forms Class Composition Designer support
+		Container.Add(Me)
+	End Sub
+
+	Public Sub New()
+		MyBase.New()
+
+		'This call is required by the Component Designer.
+		InitializeComponent()
+
+	End Sub
+
+	'Component overrides dispose to clean up the component list.
+	Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+		If disposing Then
+			If Not (components Is Nothing) Then
+				components.Dispose()
+			End If
+		End If
+		MyBase.Dispose(disposing)
+	End Sub
+
+	'Required by the Component Designer
+	Private components As System.ComponentModel.IContainer
+
+	'NOTE: The following procedure is required by the Component Designer
+	'It can be modified using the Component Designer.  Do not modify it
+	' using the code editor.
+	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+		components = New System.ComponentModel.Container
+	End Sub
+
+	'Validate Email
+	Public Shared Function validateEmail(emailAddress As String) As Boolean
+		Dim regex As System.Text.RegularExpressions.Regex = New Regex("^[\w-]+(?:\.[\w-]+)*@(?:[\w-]+\.)+[a-zA-Z]{2,7}$")
+
+		If regex.IsMatch(emailAddress) Then
+			return True
+		Else
+			return False
+		End If
+	End Function
+
+End Class

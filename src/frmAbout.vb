@@ -1,0 +1,14 @@
+''' <summary>
+''' The OK button's DialogResult closes this form when shown with ShowDialog.
+''' </summary>
+Public Class frmAbout
+
+	Public Sub New()
+		MyBase.New()
+
+		'This call is required by the Windows Form Designer.
+		InitializeComponent()
+
+	End Sub
+
+End Class
