@@ -68,10 +68,9 @@ Public Class MenuTests
 		Assert.Equal(0, disabled.GetPixel(2, 2).A)
 	End Sub
 
-	Private Function Draw(ByVal item As MenuItem, ByVal state As DrawItemState) As Bitmap
+	Private Sub Draw(ByVal item As MenuItem, ByVal state As DrawItemState)
 		COOLMenusOfficeXP2.DrawItem(New DrawItemEventArgs(m_Graphics, m_Form.Font, New Rectangle(0, 0, 150, 23), item.Index, state), item)
-		Return m_Bitmap
-	End Function
+	End Sub
 
 	' Colours are stored premultiplied, so a channel may round by a step or two.
 	Private Shared Sub AssertColor(ByVal r As Integer, ByVal g As Integer, ByVal b As Integer, ByVal pixel As Color)

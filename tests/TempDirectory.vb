@@ -17,15 +17,14 @@ Public MustInherit Class TempDirectory
 
 	' Saves settings.xml through the program's own clsSettings. Its text fields start empty, as
 	' Preferences saves them: loading reads columns by position, so none may be left out.
-	Protected Function SaveSettings(ByVal configure As Action(Of clsSettings)) As clsSettings
+	Protected Sub SaveSettings(ByVal configure As Action(Of clsSettings))
 		Dim settings As New clsSettings
 		settings.EmailAddress = ""
 		settings.LogPath = ""
 		settings.mailServer = ""
 		configure(settings)
 		Assert.True(settings.SaveSettings())
-		Return settings
-	End Function
+	End Sub
 
 	' Every setting on, with values unlike the defaults.
 	Protected Sub SaveEverySetting()
