@@ -37,7 +37,7 @@ Module COOLMenusOfficeXP2
         ' An item whose parent is the main menu itself is a top-level bar item. Any other item is
         ' treated as a drop-down entry.
         Dim MainParent As System.Windows.Forms.Menu = Mi.GetMainMenu()
-        Dim TextBrush As Brush
+        Dim TextBrush As Brush = Nothing
         Dim TempBrush As Brush = Nothing
         Dim Dispose As Boolean
         Dim Rect As Rectangle
@@ -133,6 +133,7 @@ Module COOLMenusOfficeXP2
                                 ' 3.5 to even, giving x = 4, so the shadow lands at 5 and the icon
                                 ' at 3.
                                 EvDrawItems.Graphics.DrawImage(MakeShadow(TmpBmp), CInt(11.5 - (m_Icon.Width / 2)) + 1, EvDrawItems.Bounds.Top + CInt(EvDrawItems.Bounds.Height / 2 - m_Icon.Height / 2) + 1)
+                                TmpBmp.Dispose()
 
                                 ' We draw to left + 1 and up - 1 to provide the
                                 ' shadow on the right + 1 bottom - 1
@@ -153,6 +154,7 @@ Module COOLMenusOfficeXP2
                     TextBrush = New SolidBrush(Color.Black)
                     TempBrush = New Drawing2D.LinearGradientBrush(Rect, Color.FromArgb(255, 252, 252, 249), Color.FromArgb(255, 252, 252, 249), Drawing2D.LinearGradientMode.Horizontal)
                     EvDrawItems.Graphics.FillRectangle(TempBrush, Rect)
+                    Dispose = True
 
                     ' Fix the "no erase" bug
                     EvDrawItems.Graphics.FillRectangle(New SolidBrush(System.Drawing.Color.FromArgb(255, 239, 237, 222)), 0, EvDrawItems.Bounds.Top, 23, EvDrawItems.Bounds.Height)
@@ -163,13 +165,17 @@ Module COOLMenusOfficeXP2
                                 ' Draw the icon onto the control
                                 EvDrawItems.Graphics.DrawImage(m_Icon, CInt(11.5 - (m_Icon.Width / 2)), EvDrawItems.Bounds.Top + CInt(EvDrawItems.Bounds.Height / 2 - m_Icon.Height / 2))
                             Else
-                                EvDrawItems.Graphics.DrawImage(CreateHazyImage(m_Icon), CInt(11.5 - (m_Icon.Width / 2)), EvDrawItems.Bounds.Top + CInt(EvDrawItems.Bounds.Height / 2 - m_Icon.Height / 2))
+                                TmpBmp = CreateHazyImage(m_Icon)
+                                EvDrawItems.Graphics.DrawImage(TmpBmp, CInt(11.5 - (m_Icon.Width / 2)), EvDrawItems.Bounds.Top + CInt(EvDrawItems.Bounds.Height / 2 - m_Icon.Height / 2))
+                                TmpBmp.Dispose()
 
                             End If
 
                         Else
                             If drawDisabledIcons = True Then
-                                EvDrawItems.Graphics.DrawImage(CreateDisabledImage(m_Icon, Color.FromArgb(255, 180, 177, 163), Color.FromArgb(255, 239, 237, 222)), CInt(11.5 - (m_Icon.Width / 2)), EvDrawItems.Bounds.Top + CInt(EvDrawItems.Bounds.Height / 2 - m_Icon.Height / 2))
+                                TmpBmp = CreateDisabledImage(m_Icon, Color.FromArgb(255, 180, 177, 163), Color.FromArgb(255, 239, 237, 222))
+                                EvDrawItems.Graphics.DrawImage(TmpBmp, CInt(11.5 - (m_Icon.Width / 2)), EvDrawItems.Bounds.Top + CInt(EvDrawItems.Bounds.Height / 2 - m_Icon.Height / 2))
+                                TmpBmp.Dispose()
                             Else
                                 EvDrawItems.Graphics.DrawImage(m_Icon, CInt(11.5 - (m_Icon.Width / 2)), EvDrawItems.Bounds.Top + CInt(EvDrawItems.Bounds.Height / 2 - m_Icon.Height / 2))
 
@@ -180,9 +186,9 @@ Module COOLMenusOfficeXP2
 
                 End If
 
-                ' Dispose is set only at the end of the highlight path. When a disabled selected
-                ' item skips that path, TempBrush is still Nothing, and this guard keeps Dispose
-                ' from being called on it.
+                ' Dispose is set at the end of the highlight path and on the unselected path. When
+                ' a disabled selected item skips the highlight, TempBrush is still Nothing, and this
+                ' guard keeps Dispose from being called on it.
                 If Dispose Then TempBrush.Dispose()
                 TempBrush = Nothing
 
@@ -196,6 +202,8 @@ Module COOLMenusOfficeXP2
                     ' whichever brush was used for the text.
                     TempBrush = TextBrush
                 Else
+                    ' A disabled selected item skips the highlight path, so TextBrush may be unset.
+                    If TextBrush IsNot Nothing Then TextBrush.Dispose()
                     TempBrush = New SolidBrush(Color.FromArgb(255, 197, 194, 184))
                 End If
                 ' Text starts 3 pixels right of the 23-pixel sidebar.
@@ -244,11 +252,13 @@ Module COOLMenusOfficeXP2
 
                 ' Draw the checkmark
                 If Mi.Enabled Then
-                    EvDrawItems.Graphics.DrawLines(New Pen(Color.Black), CheckMark)
+                    EvDrawItems.Graphics.DrawLines(Pens.Black, CheckMark)
                 Else
 
-                    EvDrawItems.Graphics.DrawLines(New Pen(Color.Gray), CheckMark)
+                    EvDrawItems.Graphics.DrawLines(Pens.Gray, CheckMark)
                 End If
+                Pen.Dispose()
+                TempBrush.Dispose()
             End If 'Draw the checkmark
         Else
             ' Top Level item. Draw it
@@ -273,7 +283,7 @@ Module COOLMenusOfficeXP2
                 Dim xCoord As Integer = xPos - CInt(xText.Width / 2)
                 Dim yCoord As Integer = yPos - CInt(yText.Height / 2)
                 ' Draw the text
-                EvDrawItems.Graphics.DrawString(Mi.Text, m_Font, New SolidBrush(Color.Black), EvDrawItems.Bounds.Left + xCoord + 3, EvDrawItems.Bounds.Top + yCoord, Format)
+                EvDrawItems.Graphics.DrawString(Mi.Text, m_Font, Brushes.Black, EvDrawItems.Bounds.Left + xCoord + 3, EvDrawItems.Bounds.Top + yCoord, Format)
 
             ElseIf (EvDrawItems.State And DrawItemState.Selected) Then
                 Format = New StringFormat
@@ -292,7 +302,7 @@ Module COOLMenusOfficeXP2
                 Dim yText As SizeF = EvDrawItems.Graphics.MeasureString(Mi.Text, m_Font)
                 Dim xCoord As Integer = xPos - CInt(xText.Width / 2)
                 Dim yCoord As Integer = yPos - CInt(yText.Height / 2)
-                EvDrawItems.Graphics.DrawString(Mi.Text, m_Font, New SolidBrush(Color.Black), EvDrawItems.Bounds.Left + xCoord + 3, EvDrawItems.Bounds.Top + yCoord, Format)
+                EvDrawItems.Graphics.DrawString(Mi.Text, m_Font, Brushes.Black, EvDrawItems.Bounds.Left + xCoord + 3, EvDrawItems.Bounds.Top + yCoord, Format)
 
             Else
                 ' Item is unselected. Draw the default
@@ -306,8 +316,10 @@ Module COOLMenusOfficeXP2
                 Dim y_Text As SizeF = EvDrawItems.Graphics.MeasureString(Mi.Text, m_Font)
                 Dim x_Coord As Integer = x_Position - CInt(x_Text.Width / 2)
                 Dim y_Coord As Integer = y_Position - CInt(y_Text.Height / 2)
-                EvDrawItems.Graphics.DrawString(Mi.Text, m_Font, New SolidBrush(Color.Black), EvDrawItems.Bounds.Left + x_Coord + 3, EvDrawItems.Bounds.Top + y_Coord, Format)
+                EvDrawItems.Graphics.DrawString(Mi.Text, m_Font, Brushes.Black, EvDrawItems.Bounds.Left + x_Coord + 3, EvDrawItems.Bounds.Top + y_Coord, Format)
             End If
+            Format.Dispose()
+            If TempBrush IsNot Nothing Then TempBrush.Dispose()
         End If
 
     End Sub
@@ -376,10 +388,9 @@ Module COOLMenusOfficeXP2
         For x = 0 To ShadowFor.Width - 1
             For y = 0 To ShadowFor.Height - 1
                 c = ShadowFor.GetPixel(x, y)
-                ' Only pixels whose ARGB value is exactly zero are left alone. Any other pixel,
-                ' including transparent pixels carrying a colour, becomes the translucent black
-                ' shadow.
-                If c.ToArgb <> 0 Then
+                ' Only fully transparent pixels are left alone. Any other pixel becomes the
+                ' translucent black shadow.
+                If c.A <> 0 Then
 
                     ShadowFor.SetPixel(x, y, Color.FromArgb(80, 0, 0, 0))
                 End If
@@ -446,19 +457,19 @@ Module COOLMenusOfficeXP2
                             ' Emboss colour is just like an extrusion - draw the emboss colour on the
                             ' Right and Bottom pixels
 
-                            If (x + 1) < (Bmp.Width - 1) Then
+                            If (x + 1) < Bmp.Width Then
                                 Pixel = Bmp.GetPixel(x + 1, y)
                                 If Pixel.A = 0 Then
                                     Bmp.SetPixel(x + 1, y, EmbossClr)
                                 End If
                             End If
-                            If (y + 1) < (Bmp.Height - 1) Then
+                            If (y + 1) < Bmp.Height Then
                                 Pixel = Bmp.GetPixel(x, y + 1)
                                 If Pixel.A = 0 Then
                                     Bmp.SetPixel(x, y + 1, EmbossClr)
                                 End If
                             End If
-                            If (x + 1) < (Bmp.Width - 1) And (y + 1) < (Bmp.Height - 1) Then
+                            If (x + 1) < Bmp.Width And (y + 1) < Bmp.Height Then
                                 Pixel = Bmp.GetPixel(x + 1, y + 1)
                                 If Pixel.A = 0 Then
                                     Bmp.SetPixel(x + 1, y + 1, EmbossClr)

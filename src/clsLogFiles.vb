@@ -12,10 +12,9 @@ Public Class clsLogFiles
 	Public Sub createLog()
 
 		Dim logPath As String = objSettings.LogPath
-		' Day, month and year are joined without padding, so day 5 and month 3 give 53
-		' followed by the year.
-		Dim objHourLogFile As New FileInfo(logPath & "/" & Now.Day & Now.Month & Now.Year  & ".csv")
-		filePathInfo = logPath & "/" & Now.Day & Now.Month & Now.Year & ".csv"
+		' Day and month take two digits each, so day 5 of March gives 0503 followed by the year.
+		Dim objHourLogFile As New FileInfo(logPath & "/" & Now.ToString("ddMMyyyy") & ".csv")
+		filePathInfo = logPath & "/" & Now.ToString("ddMMyyyy") & ".csv"
 		If objHourLogFile.Exists = False Then
 			' Close at once so the handle is released before later appends open the file.
 			objHourLogFile.Create().Close()
@@ -33,8 +32,8 @@ Public Class clsLogFiles
 	
 	Public Sub writeToLog(ByVal logText As String)
 		Dim logPath As String = objSettings.LogPath
-		Dim objLogfile As New FileInfo(logPath & "/" & Now.Day & Now.Month & Now.Year  & ".csv")
-		filePathInfo = logPath & "/" & Now.Day & Now.Month & Now.Year  & ".csv"
+		Dim objLogfile As New FileInfo(logPath & "/" & Now.ToString("ddMMyyyy") & ".csv")
+		filePathInfo = logPath & "/" & Now.ToString("ddMMyyyy") & ".csv"
 		
 		objLogfile = Nothing
 		

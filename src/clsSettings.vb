@@ -136,11 +136,12 @@ Public Class clsSettings
 
 			dr(0) = m_Interval 'interval
 			dr(1) = m_BlnEmail 'email
-			dr(2) = m_EmailAddress
+			' Unset text is written empty: WriteXml leaves out null columns, and loading reads by position.
+			dr(2) = If(m_EmailAddress, "")
 			dr(3) = m_MinimumSpace
 			dr(4) = m_WriteToLog 'write to log
-			dr(5) = m_LogPath
-			dr(6) = m_MailServer
+			dr(5) = If(m_LogPath, "")
+			dr(6) = If(m_MailServer, "")
 			dr(7) = m_StartUp
 			dtCreateStng.Rows.Add(dr)
 			dsSaveSettings.WriteXml("settings.xml")

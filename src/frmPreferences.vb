@@ -52,9 +52,9 @@ Public Class frmPreferences
         numMb.Value = settings.MinimumSpace
         txtMailServer.Text = settings.mailServer
         chkStartUp.Checked = settings.StartUp
-            ' This must stay after the numMb and chkEmailDetails assignments. Those fire handlers
-            ' that call EnableEmailFeatures unconditionally, so this block resets the email fields
-            ' to match the checkbox.
+            ' This must stay after the chkEmailDetails assignment. It fires a handler that calls
+            ' EnableEmailFeatures unconditionally, so this block resets the email fields to match
+            ' the checkbox.
             If chkEmailDetails.Checked = True Then
                 EnableEmailFeatures()
                 cancelEnabled_applyEnabled()
@@ -156,7 +156,7 @@ Public Class frmPreferences
     End Sub
 
     Private Sub numMb_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles numMb.ValueChanged
-        EnableEmailFeatures()
+        If chkEmailDetails.Checked Then EnableEmailFeatures()
         cancelEnabled_applyEnabled()
     End Sub
 
@@ -165,7 +165,7 @@ Public Class frmPreferences
     ''' form changed straight away.
     ''' </summary>
     Private Sub numMb_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles numMb.KeyDown
-        EnableEmailFeatures()
+        If chkEmailDetails.Checked Then EnableEmailFeatures()
         cancelEnabled_applyEnabled()
     End Sub
     Private Sub txtMailServer_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMailServer.TextChanged
@@ -222,13 +222,14 @@ Public Class frmPreferences
         settingsObj.mailServer = txtMailServer.Text
         settingsObj.StartUp = chkStartUp.Checked
 
-        ' Apply and Cancel are disabled before the save result is known, so they stay disabled
-        ' after a failed save until a control changes.
+        ' Apply and Cancel are disabled before the save result is known, and enabled again after
+        ' a failed save so that it can be retried or cancelled.
         cancelDisabled_applyDisabled()  'disable apply and cancel buttons until user modifies control
         If settingsObj.SaveSettings() = True Then
             MsgBox("Settings have been saved", MsgBoxStyle.Information, "Saved")
         Else
             MsgBox("Settings could not be saved", MsgBoxStyle.Exclamation, "Error")
+            cancelEnabled_applyEnabled()
         End If
 
     End Sub
@@ -254,9 +255,13 @@ Public Class frmPreferences
         settingsObj.StartUp = chkStartUp.Checked
 
         Me.cancelDisabled_applyDisabled()     'disable apply and cancel buttons until user modifies control
-        ' The form closes whatever SaveSettings returns.
-        settingsObj.SaveSettings()
-        Me.Close()
+        ' The form closes only once the settings are saved.
+        If settingsObj.SaveSettings() = True Then
+            Me.Close()
+        Else
+            MsgBox("Settings could not be saved", MsgBoxStyle.Exclamation, "Error")
+            cancelEnabled_applyEnabled()
+        End If
     End Sub
 
 #End Region

@@ -31,7 +31,7 @@ Public Class ServiceTests
 	<InlineData(False)>
 	Public Sub StartServiceLogsEachFixedDrive(ByVal writeToLog As Boolean)
 		SaveServiceSettings(writeToLog, 1)
-		Dim csv As String = Path.Combine(Folder, Now.Day & Now.Month & Now.Year & ".csv")
+		Dim csv As String = Path.Combine(Folder, Now.ToString("ddMMyyyy") & ".csv")
 
 		m_Form.mnuStartService.PerformClick()
 

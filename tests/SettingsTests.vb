@@ -16,6 +16,20 @@ Public Class SettingsTests
 		Assert.True(read.StartUp)
 	End Sub
 
+	<Fact>
+	Public Sub SettingsSavedWithUnsetTextAreReadBack()
+		Dim settings As New clsSettings
+		settings.Interval = 5
+		settings.StartUp = True
+		Assert.True(settings.SaveSettings())
+
+		Dim read As New clsSettings
+		Assert.Equal(5, read.Interval)
+		Assert.Equal(20, read.MinimumSpace)
+		Assert.Equal("", read.LogPath)
+		Assert.True(read.StartUp)
+	End Sub
+
 	<Theory>
 	<InlineData(Nothing)>
 	<InlineData("<settings><Interval>oops")>
@@ -40,7 +54,7 @@ Public Class SettingsTests
 	<Fact>
 	Public Sub LogFilesAreCreatedAndAppended()
 		SaveSettings(Sub(s) s.LogPath = Folder)
-		Dim csv As String = Path.Combine(Folder, Now.Day & Now.Month & Now.Year & ".csv")
+		Dim csv As String = Path.Combine(Folder, Now.ToString("ddMMyyyy") & ".csv")
 		Dim errorLog As String = Path.Combine(Folder, "errorLog.log")
 
 		Dim log As New clsLogFiles

@@ -15,13 +15,9 @@ Public MustInherit Class TempDirectory
 		Environment.CurrentDirectory = Folder
 	End Sub
 
-	' Saves settings.xml through the program's own clsSettings. Its text fields start empty, as
-	' Preferences saves them: loading reads columns by position, so none may be left out.
+	' Saves settings.xml through the program's own clsSettings.
 	Protected Sub SaveSettings(ByVal configure As Action(Of clsSettings))
 		Dim settings As New clsSettings
-		settings.EmailAddress = ""
-		settings.LogPath = ""
-		settings.mailServer = ""
 		configure(settings)
 		Assert.True(settings.SaveSettings())
 	End Sub
