@@ -12,8 +12,7 @@ Public Class clsAlerts
 	''' is logged.
 	''' </summary>
 	Public Sub Alert(ByVal bodyText As String)
-		Dim blnSend As Boolean = True
-		If checkSendAlert() = blnSend Then
+		If checkSendAlert() Then
 			sendEmailAlert(bodyText)
 		End If
 		
@@ -24,7 +23,7 @@ Public Class clsAlerts
 	''' Sender and recipient are the same configured address. Any failure is swallowed and only
 	''' noted in the error log.
 	''' </summary>
-	Private Function sendEmailAlert(ByVal bodyText As String)
+	Private Sub sendEmailAlert(ByVal bodyText As String)
 		Try
 			Dim objMsg As New MailMessage
 			With objMsg
@@ -46,7 +45,7 @@ Public Class clsAlerts
 				.Start()
 			End With
 		End Try
-	End Function
+	End Sub
 	
 	Private Sub writeAlertErrorLog()
 		Dim objstng As New clsSettings
