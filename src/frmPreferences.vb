@@ -26,7 +26,6 @@ Public Class frmPreferences
     End Sub
 
     Private Sub getSettings()
-        Dim enabled As Boolean = True
         Dim settings As New clsSettings 'get setting objects
 
         'assign settings from Settings to controls on Form
@@ -39,7 +38,7 @@ Public Class frmPreferences
         End If
         txtEmailAddress.Text = settings.EmailAddress
         chkLogSpace.Checked = settings.WriteToLog
-        If chkLogSpace.Checked = enabled Then
+        If chkLogSpace.Checked Then
             btnBrowse.Enabled = True
             lblLogPath.Enabled = True
         Else
@@ -129,8 +128,7 @@ Public Class frmPreferences
     End Sub
 
     Private Sub chkLogSpace_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkLogSpace.CheckedChanged
-        Dim enabled As Boolean = True
-        If chkLogSpace.Checked = enabled Then
+        If chkLogSpace.Checked Then
             cancelEnabled_applyEnabled()
             lblLogPath.Enabled = True
             btnBrowse.Enabled = True
@@ -218,7 +216,6 @@ Public Class frmPreferences
         settingsObj.MinimumSpace = CType(numMb.Value, Int32)
         settingsObj.WriteToLog = chkLogSpace.Checked
         settingsObj.LogPath = lblLogPath.Text
-        settingsObj.EmailAddress = txtEmailAddress.Text
         settingsObj.mailServer = txtMailServer.Text
         settingsObj.StartUp = chkStartUp.Checked
 
@@ -250,7 +247,6 @@ Public Class frmPreferences
         settingsObj.MinimumSpace = CType(numMb.Value, Int32)
         settingsObj.WriteToLog = chkLogSpace.Checked
         settingsObj.LogPath = lblLogPath.Text
-        settingsObj.EmailAddress = txtEmailAddress.Text
         settingsObj.mailServer = txtMailServer.Text
         settingsObj.StartUp = chkStartUp.Checked
 
@@ -271,10 +267,8 @@ Public Class frmPreferences
     ''' This returns at the first failing rule, so at most one error icon is set per click.
     ''' </summary>
     Private Function validateMinorControls() As Boolean
-        Dim enabledState As Boolean = True
-
         'LogPath must relate to an actual folder on the disk
-        If Len(lblLogPath.Text) = 0 And lblLogPath.Enabled = enabledState Then
+        If Len(lblLogPath.Text) = 0 And lblLogPath.Enabled Then
             ' An empty path is only an error while logging is on. lblLogPath.Enabled follows
             ' chkLogSpace.Checked, and the icon sits on the checkbox.
             errProvider.SetError(chkLogSpace, "Please choose a path to your log files")
@@ -282,7 +276,7 @@ Public Class frmPreferences
         End If
 
         ' only validate if enabled i.e. EmailUser is checked
-        If chkEmailDetails.Checked = enabledState Then
+        If chkEmailDetails.Checked Then
             'validate single or comma delimited list of email addresses
             ' first call our clsValidate Class to determine if correctly formatted email address(es) entered
             '- or dont validate if user sets EmailUser left unchecked 
