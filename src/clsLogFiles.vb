@@ -13,12 +13,12 @@ Public Class clsLogFiles
 
 		Dim logPath As String = objSettings.LogPath
 		' Day and month take two digits each, so day 5 of March gives 0503 followed by the year.
-		Dim objHourLogFile As New FileInfo(logPath & "/" & Now.ToString("ddMMyyyy") & ".csv")
+		Dim objDayLogFile As New FileInfo(logPath & "/" & Now.ToString("ddMMyyyy") & ".csv")
 		filePathInfo = logPath & "/" & Now.ToString("ddMMyyyy") & ".csv"
-		If objHourLogFile.Exists = False Then
+		If objDayLogFile.Exists = False Then
 			' Close at once so the handle is released before later appends open the file.
-			objHourLogFile.Create().Close()
-			objHourLogFile = Nothing
+			objDayLogFile.Create().Close()
+			objDayLogFile = Nothing
 		End If
 		
 		Dim objErrorLogfile As New FileInfo(logPath & "/errorLog.log")
@@ -32,10 +32,7 @@ Public Class clsLogFiles
 	
 	Public Sub writeToLog(ByVal logText As String)
 		Dim logPath As String = objSettings.LogPath
-		Dim objLogfile As New FileInfo(logPath & "/" & Now.ToString("ddMMyyyy") & ".csv")
 		filePathInfo = logPath & "/" & Now.ToString("ddMMyyyy") & ".csv"
-		
-		objLogfile = Nothing
 		
 		' AppendText creates the file when missing, so createLog need not run first.
 		Dim sw As StreamWriter = File.AppendText(filePathInfo)
