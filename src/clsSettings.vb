@@ -18,32 +18,32 @@ Public Class clsSettings
 	''' </summary>
 	Public Sub New()
 		Try
-			Dim ds As New dataset()
+			Dim ds As New DataSet()
 			ds.ReadXml("settings.xml")
     
 			' Columns are read by position, so the file must hold all eight in the order
 			' SaveSettings writes them. Without a schema, ReadXml yields strings, which the
 			' implicit conversions parse.
-			m_interval = ds.Tables(0).Rows(0).Item(0)
- 				m_blnEmail = ds.Tables(0).Rows(0).Item(1)
-			m_emailaddress = ds.Tables(0).Rows(0).Item(2)
-			m_minimumSpace = ds.Tables(0).Rows(0).Item(3)
-			m_writeToLog = ds.Tables(0).Rows(0).Item(4)
-			m_logPath = ds.Tables(0).Rows(0).Item(5)
-			m_mailServer = ds.Tables(0).Rows(0).Item(6)
-			m_startUp = ds.Tables(0).Rows(0).Item(7)
+			m_Interval = ds.Tables(0).Rows(0).Item(0)
+			m_BlnEmail = ds.Tables(0).Rows(0).Item(1)
+			m_EmailAddress = ds.Tables(0).Rows(0).Item(2)
+			m_MinimumSpace = ds.Tables(0).Rows(0).Item(3)
+			m_WriteToLog = ds.Tables(0).Rows(0).Item(4)
+			m_LogPath = ds.Tables(0).Rows(0).Item(5)
+			m_MailServer = ds.Tables(0).Rows(0).Item(6)
+			m_StartUp = ds.Tables(0).Rows(0).Item(7)
 		Catch
 			m_Interval = 1
 			m_BlnEmail = False
 			m_MinimumSpace =20
 			m_WriteToLog = False
-			m_startUp = False
+			m_StartUp = False
 		End Try
 	End Sub
 	
 	Public Property Interval() As Integer
 		Get
-			Return m_interval
+			Return m_Interval
 		End Get
 		Set
 			m_Interval = Value
@@ -120,8 +120,8 @@ Public Class clsSettings
 	Public Function SaveSettings()
 		
 		Try
-			Dim dsSaveSettings As New Dataset("dsSolneVoSettingsSave")
-			Dim dtCreateStng As New Datatable("settings")
+			Dim dsSaveSettings As New DataSet("dsSolneVoSettingsSave")
+			Dim dtCreateStng As New DataTable("settings")
 			dtCreateStng.Columns.Add("Interval", Type.GetType("System.Int32"))
 			dtCreateStng.Columns.Add("Email", Type.GetType("System.Boolean"))
 			dtCreateStng.Columns.Add("EmailAddress", Type.GetType("System.String"))
