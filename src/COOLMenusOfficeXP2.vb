@@ -39,10 +39,10 @@ Module COOLMenusOfficeXP2
         Dim MainParent As System.Windows.Forms.Menu = Mi.GetMainMenu()
         Dim TextBrush As Brush = Nothing
         Dim TempBrush As Brush = Nothing
-        Dim Dispose As Boolean
+        Dim DisposeTempBrush As Boolean
         Dim Rect As Rectangle
         Dim Format As StringFormat
-        Dim o As Object
+        Dim BackgroundBrush As Brush
         Dim Pen As Pen
         Dim TmpBmp As Bitmap
 
@@ -83,10 +83,10 @@ Module COOLMenusOfficeXP2
 
                         ' The whole row is cleared to the menu background before the highlight, so
                         ' nothing from the previous state shows through.
-                        o = New Drawing2D.LinearGradientBrush(Rect, Color.FromArgb(255, 252, 252, 249), Color.FromArgb(255, 252, 252, 249), Drawing2D.LinearGradientMode.Horizontal)
-                        EvDrawItems.Graphics.FillRectangle(o, Rect)
-                        o.Dispose()
-                        o = Nothing
+                        BackgroundBrush = New Drawing2D.LinearGradientBrush(Rect, Color.FromArgb(255, 252, 252, 249), Color.FromArgb(255, 252, 252, 249), Drawing2D.LinearGradientMode.Horizontal)
+                        EvDrawItems.Graphics.FillRectangle(BackgroundBrush, Rect)
+                        BackgroundBrush.Dispose()
+                        BackgroundBrush = Nothing
 
                         If BorderAroundRectangle = True Then
                             If showSelectOverSidebar = True Then
@@ -144,7 +144,7 @@ Module COOLMenusOfficeXP2
                                 EvDrawItems.Graphics.DrawImage(m_Icon, CInt(11.5 - (m_Icon.Width / 2)), EvDrawItems.Bounds.Top + CInt(EvDrawItems.Bounds.Height / 2 - m_Icon.Height / 2))
                             End If
                         End If
-                        Dispose = True
+                        DisposeTempBrush = True
 
                     End If
 
@@ -154,7 +154,7 @@ Module COOLMenusOfficeXP2
                     TextBrush = New SolidBrush(Color.Black)
                     TempBrush = New Drawing2D.LinearGradientBrush(Rect, Color.FromArgb(255, 252, 252, 249), Color.FromArgb(255, 252, 252, 249), Drawing2D.LinearGradientMode.Horizontal)
                     EvDrawItems.Graphics.FillRectangle(TempBrush, Rect)
-                    Dispose = True
+                    DisposeTempBrush = True
 
                     ' Fix the "no erase" bug
                     EvDrawItems.Graphics.FillRectangle(New SolidBrush(System.Drawing.Color.FromArgb(255, 239, 237, 222)), 0, EvDrawItems.Bounds.Top, 23, EvDrawItems.Bounds.Height)
@@ -186,10 +186,10 @@ Module COOLMenusOfficeXP2
 
                 End If
 
-                ' Dispose is set at the end of the highlight path and on the unselected path. When
-                ' a disabled selected item skips the highlight, TempBrush is still Nothing, and this
-                ' guard keeps Dispose from being called on it.
-                If Dispose Then TempBrush.Dispose()
+                ' DisposeTempBrush is set at the end of the highlight path and on the unselected path.
+                ' When a disabled selected item skips the highlight, TempBrush is still Nothing, and
+                ' this guard keeps Dispose from being called on it.
+                If DisposeTempBrush Then TempBrush.Dispose()
                 TempBrush = Nothing
 
                 ' Draw the text in the OMI_POS_TEXT position
@@ -219,7 +219,7 @@ Module COOLMenusOfficeXP2
                 EvDrawItems.Graphics.FillRectangle(TempBrush, 0, EvDrawItems.Bounds.Top, EvDrawItems.Bounds.Width, EvDrawItems.Bounds.Height)
 
                 EvDrawItems.Graphics.FillRectangle(New SolidBrush(System.Drawing.Color.FromArgb(255, 239, 237, 222)), 0, EvDrawItems.Bounds.Top, 23, EvDrawItems.Bounds.Height)
-                EvDrawItems.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 197, 194, 184)), 38, EvDrawItems.Bounds.Top, EvDrawItems.Bounds.Width - 0, EvDrawItems.Bounds.Height)
+                EvDrawItems.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 197, 194, 184)), 38, EvDrawItems.Bounds.Top, EvDrawItems.Bounds.Width, EvDrawItems.Bounds.Height)
                 TempBrush.Dispose()
                 TempBrush = Nothing
 
@@ -276,12 +276,11 @@ Module COOLMenusOfficeXP2
                 EvDrawItems.Graphics.DrawRectangle(Pens.Black, EvDrawItems.Bounds.X + 1, EvDrawItems.Bounds.Y + 1, EvDrawItems.Bounds.Width - 7, EvDrawItems.Bounds.Height - 2)
                 Dim xPos As Integer = CInt(EvDrawItems.Bounds.Width / 2)
                 Dim yPos As Integer = CInt(EvDrawItems.Bounds.Height / 2)
-                Dim xText As SizeF = EvDrawItems.Graphics.MeasureString(Mi.Text, m_Font)
-                Dim yText As SizeF = EvDrawItems.Graphics.MeasureString(Mi.Text, m_Font)
+                Dim TextSize As SizeF = EvDrawItems.Graphics.MeasureString(Mi.Text, m_Font)
                 ' Text is centred in the item. With a width of 60 and a text width of 30, xCoord
                 ' is 15, so the text is drawn at Left + 18 after the extra 3-pixel offset.
-                Dim xCoord As Integer = xPos - CInt(xText.Width / 2)
-                Dim yCoord As Integer = yPos - CInt(yText.Height / 2)
+                Dim xCoord As Integer = xPos - CInt(TextSize.Width / 2)
+                Dim yCoord As Integer = yPos - CInt(TextSize.Height / 2)
                 ' Draw the text
                 EvDrawItems.Graphics.DrawString(Mi.Text, m_Font, Brushes.Black, EvDrawItems.Bounds.Left + xCoord + 3, EvDrawItems.Bounds.Top + yCoord, Format)
 
@@ -298,10 +297,9 @@ Module COOLMenusOfficeXP2
                 EvDrawItems.Graphics.DrawRectangle(New Pen(System.Drawing.Color.DimGray), EvDrawItems.Bounds.X + 1, EvDrawItems.Bounds.Y + 1, EvDrawItems.Bounds.Width - 7, EvDrawItems.Bounds.Height)
                 Dim xPos As Integer = CInt(EvDrawItems.Bounds.Width / 2)
                 Dim yPos As Integer = CInt(EvDrawItems.Bounds.Height / 2)
-                Dim xText As SizeF = EvDrawItems.Graphics.MeasureString(Mi.Text, m_Font)
-                Dim yText As SizeF = EvDrawItems.Graphics.MeasureString(Mi.Text, m_Font)
-                Dim xCoord As Integer = xPos - CInt(xText.Width / 2)
-                Dim yCoord As Integer = yPos - CInt(yText.Height / 2)
+                Dim TextSize As SizeF = EvDrawItems.Graphics.MeasureString(Mi.Text, m_Font)
+                Dim xCoord As Integer = xPos - CInt(TextSize.Width / 2)
+                Dim yCoord As Integer = yPos - CInt(TextSize.Height / 2)
                 EvDrawItems.Graphics.DrawString(Mi.Text, m_Font, Brushes.Black, EvDrawItems.Bounds.Left + xCoord + 3, EvDrawItems.Bounds.Top + yCoord, Format)
 
             Else
@@ -310,13 +308,12 @@ Module COOLMenusOfficeXP2
                 Format.HotkeyPrefix = System.Drawing.Text.HotkeyPrefix.Show
                 Format.SetTabStops(30, New Single() {0})
                 EvDrawItems.Graphics.FillRectangle(SystemBrushes.Control, EvDrawItems.Bounds.X, EvDrawItems.Bounds.Y, EvDrawItems.Bounds.Width + 1, EvDrawItems.Bounds.Height)
-                Dim x_Position As Integer = CInt(EvDrawItems.Bounds.Width / 2)
-                Dim y_Position As Integer = CInt(EvDrawItems.Bounds.Height / 2)
-                Dim x_Text As SizeF = EvDrawItems.Graphics.MeasureString(Mi.Text, m_Font)
-                Dim y_Text As SizeF = EvDrawItems.Graphics.MeasureString(Mi.Text, m_Font)
-                Dim x_Coord As Integer = x_Position - CInt(x_Text.Width / 2)
-                Dim y_Coord As Integer = y_Position - CInt(y_Text.Height / 2)
-                EvDrawItems.Graphics.DrawString(Mi.Text, m_Font, Brushes.Black, EvDrawItems.Bounds.Left + x_Coord + 3, EvDrawItems.Bounds.Top + y_Coord, Format)
+                Dim xPos As Integer = CInt(EvDrawItems.Bounds.Width / 2)
+                Dim yPos As Integer = CInt(EvDrawItems.Bounds.Height / 2)
+                Dim TextSize As SizeF = EvDrawItems.Graphics.MeasureString(Mi.Text, m_Font)
+                Dim xCoord As Integer = xPos - CInt(TextSize.Width / 2)
+                Dim yCoord As Integer = yPos - CInt(TextSize.Height / 2)
+                EvDrawItems.Graphics.DrawString(Mi.Text, m_Font, Brushes.Black, EvDrawItems.Bounds.Left + xCoord + 3, EvDrawItems.Bounds.Top + yCoord, Format)
             End If
             Format.Dispose()
             If TempBrush IsNot Nothing Then TempBrush.Dispose()
@@ -369,8 +366,6 @@ Module COOLMenusOfficeXP2
             Format.Dispose()
             Format = Nothing
         End If
-
-        Format = Nothing
 
     End Sub
 
@@ -491,7 +486,7 @@ Module COOLMenusOfficeXP2
 
     End Function
 
-    'Create Haxy Image 
+    'Create Hazy Image
     Public Function CreateHazyImage(ByRef Img As Image) As Image
         Dim Pixel As Color
         Dim Bmp As Bitmap
